@@ -164,7 +164,7 @@ ERROR_HANDLER:
         m_isDirty = False
     End Sub
 
-    Private Sub UserControl_Terminate()
+    Private Sub UserControl_Terminate() Handles Me.Disposed
         On Error GoTo ERROR_HANDLER
 
         m_helpTexts = Nothing
@@ -359,7 +359,7 @@ ERROR_HANDLER:
         m_helpTexts.Add(txtEmailToSubject.Name, CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 47))
     End Sub
 
-    Private Sub cmdTo_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub cmdTo_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdTo.MouseMove
         HandleMouseMove(cmdTo.Name)
     End Sub
 
@@ -375,10 +375,11 @@ ERROR_HANDLER:
         HandleMouseMove(chkSendAllReminders.Name)
     End Sub
 
-    Private Sub frmEmailAddress_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmEmailAddress_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmEmailAddress.MouseMove
+        HandleMouseMove(frmEmailAddress.Name)
     End Sub
 
-    Private Sub frmOptions_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmOptions_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmOptions.MouseMove
         With frmOptions
             Call HandleMouseMove(.Name)
         End With
