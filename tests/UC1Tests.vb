@@ -57,8 +57,8 @@ Public Class UC1Tests
         End With
     End Sub
 
-    Private Sub MoveOnto(ByVal theName As String)
-        GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(theName), {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
+    Private Sub MoveOnto(ByVal theControl As Control)
+        GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(theControl, {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
     End Sub
 
     Private Sub m_timer_Tick(sender As Object, e As EventArgs) Handles m_timer.Tick
@@ -203,19 +203,19 @@ Public Class UC1Tests
         Dim oHelp As New Dictionary(Of String, String) From {{"frmEmailAddress", "Where the email reminders are sent, and the subject they carry."}, {"cmdTo", "Choose the recipients from the address book."}, {"txtEmailTo", "Type the email addresses where reminders are to be sent, or choose them with To..."}, {"frmOptions", "Which reminders are sent, and how."}, {"chkSendAllReminders", "Send an email for every flagged item whose reminder pops up."}, {"chkHighImportance", "Mark every email reminder as high importance."}, {"chkLimitWanted", "Cut the text of each email reminder to the number of characters given."}, {"txtLimitCount", "The most characters an email reminder may hold."}, {"txtEmailToSubject", "Text put before the original subject of each email reminder."}}
         For Each oPair In oHelp
             m_host.HotHelp.Clear()
-            MoveOnto(oPair.Key)
-            MoveOnto(oPair.Key)
+            MoveOnto(Find(oPair.Key))
+            MoveOnto(Find(oPair.Key))
             Assert.Equal({oPair.Value}, m_host.HotHelp)
         Next
     End Sub
 
     <Fact> Public Sub HelpIsSentAgainAfterResetOrEdit()
         OpenPage()
-        MoveOnto("cmdTo")
+        MoveOnto(Find("cmdTo"))
         m_page.SendPropMessage("ResetHelpText", "")
-        MoveOnto("cmdTo")
+        MoveOnto(Find("cmdTo"))
         Find("txtEmailTo").Text = "a@x"
-        MoveOnto("cmdTo")
+        MoveOnto(Find("cmdTo"))
         Assert.Equal({"Choose the recipients from the address book.", "Choose the recipients from the address book.", "", "Choose the recipients from the address book."}, m_host.HotHelp.Skip(m_host.HotHelp.Count - 4))
     End Sub
 
@@ -224,7 +224,7 @@ Public Class UC1Tests
         Dim oButton = Find("cmdTo")
         m_host.HotHelp.Clear()
         CType(m_page, Control).Dispose()
-        GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oButton, {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
+        MoveOnto(oButton)
         Assert.Empty(m_host.HotHelp)
         Assert.Empty(m_dialogs)
     End Sub
