@@ -8,8 +8,8 @@ Namespace ElnetoShared
         Const m_languageFile As String = "Language.ini"
 
         ''' <summary>
-        ''' Fills a new dictionary from the [theSection] part of the language file that stands beside
-        ''' the running program. Each "number=text" line gives one string; the text is kept as written.
+        ''' Fills a new dictionary from the [theSection] part of the language file beside this library,
+        ''' which lies beside the program that runs the page. Each "number=text" line gives one string; the text is kept as written.
         ''' </summary>
         Public Shared Sub YSUtil_LoadLanguageStrings(ByRef theStrings As Dictionary(Of String, String), ByVal theSection As String)
             Dim strLine As String
@@ -17,7 +17,7 @@ Namespace ElnetoShared
             Dim isInSection As Boolean = False
 
             theStrings = New Dictionary(Of String, String)
-            For Each strLine In IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, m_languageFile))
+            For Each strLine In IO.File.ReadAllLines(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CYSUtil).Assembly.Location), m_languageFile))
                 If strLine.Trim().StartsWith("[") Then
                     isInSection = (strLine.Trim() = "[" & theSection & "]")
                 Else
