@@ -21,7 +21,7 @@ End Class
 Public Class UC1Tests
     Implements IDisposable
 
-    Const m_app As String = "Reminder Add-in"
+    ReadOnly m_app As String = ElnetoShared.CYSUtil.YSUtil_GetAppTitle()
     Const m_section As String = "EmailReminders"
 
     Dim m_form As New Form
