@@ -9,7 +9,8 @@ Namespace ElnetoShared
 
         ''' <summary>
         ''' Fills a new dictionary from the [theSection] part of the language file beside this library,
-        ''' which lies beside the program that runs the page. Each "number=text" line gives one string; the text is kept as written.
+        ''' which lies beside the program that runs the page. Each "number=text" line gives one
+        ''' string; the text is kept as written.
         ''' </summary>
         Public Shared Sub YSUtil_LoadLanguageStrings(ByRef theStrings As Dictionary(Of String, String), ByVal theSection As String)
             Dim strLine As String

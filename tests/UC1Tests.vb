@@ -23,6 +23,7 @@ Public Class UC1Tests
 
     ReadOnly m_app As String = ElnetoShared.CYSUtil.YSUtil_GetAppTitle()
     Const m_section As String = "EmailReminders"
+    ReadOnly m_checkBoxes As String() = {"chkSendAllReminders", "chkHighImportance", "chkLimitWanted", "chkDeleteAfterSend"}
 
     Dim m_form As New Form
     Dim m_host As New TestHost
@@ -101,7 +102,7 @@ Public Class UC1Tests
             iCount += 1
             Assert.Equal(iCount, m_host.StatusChanges)
         Next
-        For Each strName In {"chkSendAllReminders", "chkHighImportance", "chkLimitWanted", "chkDeleteAfterSend"}
+        For Each strName In m_checkBoxes
             Toggle(strName)
             iCount += 1
             Assert.Equal(iCount, m_host.StatusChanges)
@@ -143,7 +144,7 @@ Public Class UC1Tests
         Find("txtEmailTo").Text = " a@x "
         Find("txtEmailToSubject").Text = "S"
         Find("txtLimitCount").Text = "12"
-        For Each strName In {"chkSendAllReminders", "chkHighImportance", "chkLimitWanted", "chkDeleteAfterSend"}
+        For Each strName In m_checkBoxes
             Toggle(strName)
         Next
         m_page.Apply()
