@@ -275,9 +275,11 @@ ERROR_HANDLER:
             txtLimitCount.Enabled = True
         End If
 
-        ' A non-numeric LimitCount makes CInt raise an error. That jumps to the handler, so
-        ' DeleteAfterSend is not loaded.
-        txtLimitCount.Text = CInt(GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "LimitCount", "99999"))
+        ' A non-numeric LimitCount is shown as it was saved: CInt would raise an error and skip
+        ' loading DeleteAfterSend.
+        s = GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "LimitCount", "99999")
+        If IsNumeric(s) Then s = CInt(s)
+        txtLimitCount.Text = s
 
         iCheckState = Val(GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "DeleteAfterSend", "0"))
         chkDeleteAfterSend.CheckState = iCheckState

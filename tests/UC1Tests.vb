@@ -168,12 +168,13 @@ Public Class UC1Tests
         Assert.True(CType(Find("chkDeleteAfterSend"), CheckBox).Checked)
     End Sub
 
-    <Fact> Public Sub NonNumericLimitShowsErrorAndStops()
+    <Fact> Public Sub NonNumericLimitIsShownAndTheLoadGoesOn()
         SaveSetting(m_app, m_section, "LimitCount", "abc")
         SaveSetting(m_app, m_section, "DeleteAfterSend", "1")
         OpenPage()
-        Assert.Equal({"EmailReminders.LoadValues"}, m_dialogs)
-        Assert.False(CType(Find("chkDeleteAfterSend"), CheckBox).Checked)
+        Assert.Empty(m_dialogs)
+        Assert.Equal("abc", Find("txtLimitCount").Text)
+        Assert.True(CType(Find("chkDeleteAfterSend"), CheckBox).Checked)
     End Sub
 
     <Fact> Public Sub J7_EnabledSetsControlsAndWarnsWhenNotConfigured()
