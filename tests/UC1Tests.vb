@@ -75,7 +75,7 @@ Public Class UC1Tests
         Next
     End Sub
 
-    <Fact> Public Sub J1_OpenShowsCaptionsAndWritesDefaults()
+    <Fact> Public Sub OpenShowsCaptionsAndWritesDefaults()
         OpenPage()
         Assert.Equal("To...", Find("cmdTo").Text)
         Assert.Equal("General Options", Find("frmOptions").Text)
@@ -94,7 +94,7 @@ Public Class UC1Tests
         Assert.Equal("none", GetSetting(m_app, m_section, "SendAllReminders", "none"))
     End Sub
 
-    <Fact> Public Sub J2_EachEditMarksDirtyAndTellsHost()
+    <Fact> Public Sub EachEditMarksDirtyAndTellsHost()
         OpenPage()
         Dim iCount As Integer = 0
         For Each strName In {"txtEmailTo", "txtEmailToSubject", "txtLimitCount"}
@@ -110,7 +110,7 @@ Public Class UC1Tests
         Assert.True(m_page.Dirty)
     End Sub
 
-    <Fact> Public Sub J3_LimitToggleEnablesCount()
+    <Fact> Public Sub LimitToggleEnablesCount()
         OpenPage()
         Assert.False(Find("txtLimitCount").Enabled)
         Toggle("chkLimitWanted")
@@ -119,7 +119,7 @@ Public Class UC1Tests
         Assert.False(Find("txtLimitCount").Enabled)
     End Sub
 
-    <Fact> Public Sub J4_ChosenRecipientsAreAppended()
+    <Fact> Public Sub ChosenRecipientsAreAppended()
         SaveSetting(m_app, m_section, "EmailTo", "A")
         SaveSetting(m_app, m_section, "EmailToRecips", "a@x")
         OpenPage()
@@ -139,7 +139,7 @@ Public Class UC1Tests
         Assert.False(m_page.Dirty)
     End Sub
 
-    <Fact> Public Sub J5_ApplySavesEverySetting()
+    <Fact> Public Sub ApplySavesEverySetting()
         OpenPage()
         Find("txtEmailTo").Text = " a@x "
         Find("txtEmailToSubject").Text = "S"
@@ -152,7 +152,7 @@ Public Class UC1Tests
         Assert.Equal({"a@x", "", "S", "0", "1", "1", "12", "1"}, {"EmailTo", "EmailToRecips", "EmailToSubject", "SendAllReminders", "HighImportance", "LimitWanted", "LimitCount", "DeleteAfterSend"}.Select(Function(k) GetSetting(m_app, m_section, k, "missing")))
     End Sub
 
-    <Fact> Public Sub J6_LoadValuesBringsBackSavedValues()
+    <Fact> Public Sub LoadValuesBringsBackSavedValues()
         SaveSetting(m_app, m_section, "EmailTo", "a@x")
         SaveSetting(m_app, m_section, "LimitWanted", "1")
         SaveSetting(m_app, m_section, "LimitCount", "40")
@@ -177,7 +177,7 @@ Public Class UC1Tests
         Assert.True(CType(Find("chkDeleteAfterSend"), CheckBox).Checked)
     End Sub
 
-    <Fact> Public Sub J7_EnabledSetsControlsAndWarnsWhenNotConfigured()
+    <Fact> Public Sub EnabledSetsControlsAndWarnsWhenNotConfigured()
         OpenPage()
         m_page.Enabled = False
         Assert.False(Find("frmEmailAddress").Enabled)
@@ -191,7 +191,7 @@ Public Class UC1Tests
         Assert.Single(m_dialogs)
     End Sub
 
-    <Fact> Public Sub J8_ModuleConfiguredCountsSavedAddressOnly()
+    <Fact> Public Sub ModuleConfiguredCountsSavedAddressOnly()
         OpenPage()
         Find("txtEmailTo").Text = "a@x"
         Assert.Equal("no", m_page.SendPropMessage("ModuleConfiguredCorrectly", ""))
@@ -200,7 +200,7 @@ Public Class UC1Tests
         Assert.Equal("ok", m_page.SendPropMessage("Other", ""))
     End Sub
 
-    <Fact> Public Sub J9_HoverSendsEachControlsHelpOnce()
+    <Fact> Public Sub HoverSendsEachControlsHelpOnce()
         OpenPage()
         Dim oHelp As New Dictionary(Of String, String) From {{"frmEmailAddress", "Where the email reminders are sent, and the subject they carry."}, {"cmdTo", "Choose the recipients from the address book."}, {"txtEmailTo", "Type the email addresses where reminders are to be sent, or choose them with To..."}, {"frmOptions", "Which reminders are sent, and how."}, {"chkSendAllReminders", "Send an email for every flagged item whose reminder pops up."}, {"chkHighImportance", "Mark every email reminder as high importance."}, {"chkLimitWanted", "Cut the text of each email reminder to the number of characters given."}, {"txtLimitCount", "The most characters an email reminder may hold."}, {"txtEmailToSubject", "Text put before the original subject of each email reminder."}}
         For Each oPair In oHelp
@@ -221,7 +221,7 @@ Public Class UC1Tests
         Assert.Equal({"Choose the recipients from the address book.", "Choose the recipients from the address book.", "", "Choose the recipients from the address book."}, m_host.HotHelp.Skip(m_host.HotHelp.Count - 4))
     End Sub
 
-    <Fact> Public Sub J10_DisposeLetsTheHostGo()
+    <Fact> Public Sub DisposeLetsTheHostGo()
         OpenPage()
         Dim oButton = Find("cmdTo")
         m_host.HotHelp.Clear()
