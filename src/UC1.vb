@@ -224,11 +224,11 @@ ERROR_HANDLER:
     Public Sub Apply() Implements ElnetoInterfaceEngine.IModulePropAPI.Apply
         SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailTo", Trim(txtEmailTo.Text))
         SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailToRecips", Trim(txtEmailTo.Tag))
-        SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailToSubject", CStr(txtEmailToSubject.Text))
+        SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailToSubject", txtEmailToSubject.Text)
         SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "SendAllReminders", CStr(chkSendAllReminders.CheckState))
         SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "HighImportance", CStr(chkHighImportance.CheckState))
         SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "LimitWanted", CStr(chkLimitWanted.CheckState))
-        SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "LimitCount", CStr(txtLimitCount.Text))
+        SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "LimitCount", txtLimitCount.Text)
         SaveSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "DeleteAfterSend", CStr(chkDeleteAfterSend.CheckState))
         m_isDirty = False
     End Sub
@@ -241,7 +241,6 @@ ERROR_HANDLER:
         On Error GoTo ERROR_HANDLER
 
         Dim iCheckState As Integer
-        Dim strHelp As String
         Dim s As String
 
         s = GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailTo", "Not Found")
@@ -255,8 +254,7 @@ ERROR_HANDLER:
         txtEmailTo.Text = GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailTo", "")
         txtEmailTo.Tag = GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailToRecips", "")
 
-        strHelp = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 36)
-        txtEmailToSubject.Text = CStr(GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailToSubject", strHelp))
+        txtEmailToSubject.Text = GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "EmailToSubject", CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 36))
 
         ' Val gives 0 for a missing or non-numeric value, which leaves the box unchecked.
         iCheckState = Val(GetSetting(CYSUtil.YSUtil_GetAppTitle(), m_section, "SendAllReminders", "1"))
