@@ -49,7 +49,7 @@ Imports ElnetoShared
         Exit Sub
 
 ERROR_HANDLER:
-        CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "EmailReminders.SetDirty")
+        CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "EmailReminders.SetDirty")
     End Sub
 
     Private Sub chkLimitWanted_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkLimitWanted.CheckStateChanged
@@ -177,7 +177,7 @@ ERROR_HANDLER:
         Exit Sub
 
 ERROR_HANDLER:
-        CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "EmailReminders.Terminate")
+        CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "EmailReminders.Terminate")
     End Sub
 
     Private Sub SetControlsWithLocalStrings()
@@ -267,7 +267,7 @@ ERROR_HANDLER:
         chkLimitWanted.CheckState = iCheckState
 
         ' Any state other than Unchecked, including Indeterminate, enables the limit box here.
-        If chkLimitWanted.CheckState = 0 Then
+        If chkLimitWanted.CheckState = CheckState.Unchecked Then
             txtLimitCount.Enabled = False
         Else
             txtLimitCount.Enabled = True
@@ -284,7 +284,7 @@ ERROR_HANDLER:
         Exit Sub
 
 ERROR_HANDLER:
-        CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "EmailReminders.LoadValues")
+        CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "EmailReminders.LoadValues")
     End Sub
 
     ''' <summary>

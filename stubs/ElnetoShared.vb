@@ -45,7 +45,7 @@ Namespace ElnetoShared
             theControl.BackColor = System.Drawing.Color.FromArgb(234, 241, 250)
         End Sub
 
-        Public Shared Sub YSUtil_MsgBox(ByVal theText As String, ByVal theStyle As Integer, ByVal theTitle As String)
+        Public Shared Sub YSUtil_MsgBox(ByVal theText As String, ByVal theStyle As MsgBoxStyle, ByVal theTitle As String)
             MsgBox(theText, theStyle, theTitle)
         End Sub
 
