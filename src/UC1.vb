@@ -380,9 +380,7 @@ ERROR_HANDLER:
     End Sub
 
     Private Sub frmOptions_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmOptions.MouseMove
-        With frmOptions
-            Call HandleMouseMove(.Name)
-        End With
+        HandleMouseMove(frmOptions.Name)
     End Sub
 
     Private Sub chkHighImportance_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkHighImportance.MouseMove
